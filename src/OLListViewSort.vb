@@ -39,7 +39,7 @@ Public Class OLListViewSort
 				' Numbers are tested before dates. If only one side is numeric, both compare as
 				' text.
 				If IsNumeric(string_x) And IsNumeric(string_y) Then
-					Return Val(string_x).CompareTo(Val(string_y))
+					Return CDbl(string_x).CompareTo(CDbl(string_y))
 				ElseIf IsDate(string_x) And IsDate(string_y) Then
 					Dim date_x As DateTime = DateTime.Parse(string_x)
 					Dim date_y As DateTime = DateTime.Parse(string_y)
@@ -50,7 +50,7 @@ Public Class OLListViewSort
 			Else
 				' Descending swaps the operands of each comparison.
 				If IsNumeric(string_x) And IsNumeric(string_y) Then
-					Return Val(string_y).CompareTo(Val(string_x))
+					Return CDbl(string_y).CompareTo(CDbl(string_x))
 				ElseIf IsDate(string_x) And IsDate(string_y) Then
 					Dim date_x As DateTime = DateTime.Parse(string_x)
 					Dim date_y As DateTime = DateTime.Parse(string_y)

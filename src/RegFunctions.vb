@@ -11,7 +11,7 @@ Module RegFunctions
 			regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
 
 			' CreateSubKey opens an existing key, so repeating this succeeds.
-			regKey.CreateSubKey(sNewKeyName)
+			regKey.CreateSubKey(sNewKeyName).Close()
 			regKey.Close()
 
 			CreateNewKey = 1

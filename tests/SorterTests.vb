@@ -6,6 +6,8 @@ Public Class SorterTests
 	<Theory>
 	<InlineData(0, SortOrder.Ascending, "10;9;100", "9;10;100")>
 	<InlineData(0, SortOrder.Descending, "10;9;100", "100;10;9")>
+	<InlineData(0, SortOrder.Ascending, "1,500;200;30", "30;200;1,500")>
+	<InlineData(0, SortOrder.Descending, "30;1,500;200", "1,500;200;30")>
 	<InlineData(0, SortOrder.Ascending, "1 Feb 2024;31 Dec 2023;15 Jan 2024", "31 Dec 2023;15 Jan 2024;1 Feb 2024")>
 	<InlineData(0, SortOrder.Descending, "1 Feb 2024;31 Dec 2023;15 Jan 2024", "1 Feb 2024;15 Jan 2024;31 Dec 2023")>
 	<InlineData(0, SortOrder.Ascending, "b;c;a", "a;b;c")>
